@@ -25,7 +25,7 @@ Public Class frmDialog2
 
         ' AuswMo2 = 0 tells the list that no end month is set, so a single month is used.
         If CheckBox1.Checked Then
-            If Bkto.GlobalModGiro.AuswMo2 < GlobalModGiro.FiMo Then
+            If Bkto.GlobalModGiro.AuswMo2 <= GlobalModGiro.FiMo Then
                 MessageBox.Show("Filter Auswahl Monat  [bis:] " & vbCrLf & _
                                 "muß größer als Filter Monat Auswahl  [von:]  sein!", _
                                 "Filter Monat [bis:]", MessageBoxButtons.OK)
@@ -62,7 +62,7 @@ Public Class frmDialog2
     Private Sub cboBis_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboBis.SelectedIndexChanged
         ' The +1 gives month numbers 1 to 12 (Januar = 1), which keeps 0 free for "no end month".
         Bkto.GlobalModGiro.AuswMo2 = cboBis.SelectedIndex + 1
-        If Bkto.GlobalModGiro.AuswMo2 < GlobalModGiro.FiMo Then
+        If Bkto.GlobalModGiro.AuswMo2 <= GlobalModGiro.FiMo Then
             MessageBox.Show("Filter Auswahl Monat  [bis:] " & vbCrLf & _
                             "muß größer als Filter Monat Auswahl  [von:]  sein!", _
                             "Filter Monat [bis:]", MessageBoxButtons.OK)

@@ -86,6 +86,14 @@ Public Class Ablauf
         Return Bei(Of T)(Sub(f) f.Close())
     End Function
 
+    ''' <summary>A mouse click on the control as the user makes it (a check box changes its state first).</summary>
+    Public Shared Sub Klicke(c As Control)
+        For Each name In {"OnClick", "OnMouseClick"}
+            Dim m = GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance)
+            m.Invoke(c, {If(name = "OnClick", EventArgs.Empty, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))})
+        Next
+    End Sub
+
     Public Shared Function Finde(Of T As Control)(wurzel As Control, passt As Func(Of T, Boolean)) As T
         For Each c As Control In wurzel.Controls
             If TypeOf c Is T AndAlso passt(DirectCast(c, T)) Then Return DirectCast(c, T)

@@ -1,6 +1,8 @@
 ''' <summary>Test data: a fresh folder with a remark list and an account table file.</summary>
 Public Module Daten
+    ''' <summary>A fresh data folder; the shared filter values start as in a newly started program.</summary>
     Public Function NeuerOrdner() As String
+        FiMo = -1 : FiMonat = "" : FiAnm = "" : FiAnm2 = "" : AuswMo2 = 0 : DrckTxt = ""
         Dim ordner = Path.Combine(Path.GetTempPath(), "bkto-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(ordner)
         File.WriteAllText(Path.Combine(ordner, "CboAnm.txt"), "Miete, Strom" & vbCrLf & "Gehalt" & vbCrLf & "Strom" & vbCrLf)
