@@ -240,6 +240,7 @@ Public Class frmShowCsv
          Next Zeile
 
          'alle Zeilen bis zum Ende markieren & Button 2 aktivieren
+         If Not flgEndeGefund Then x = .Rows.Count ' keine Leerzeile nach den Daten: nichts markieren
          For Zeile = x To (.Rows.Count - 1)
             TabImport.Rows(Zeile).Selected = True
          Next Zeile

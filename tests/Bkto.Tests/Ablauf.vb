@@ -81,6 +81,15 @@ Public Class Ablauf
                                  .Tue = Sub(f) Finde(Of Button)(f, Function(b) b.Text.Replace("&", "") = knopf).PerformClick()}
     End Function
 
+    ''' <summary>Chooses the file in the open-file dialog.</summary>
+    Public Shared Function Datei(pfad As String) As Schritt
+        Return New Schritt With {.Passt = Function(f) f.GetType().Name = "DialogForm",
+                                 .Tue = Sub(f)
+                                            Finde(Of ComboBox)(f, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = pfad
+                                            Finde(Of Button)(f, Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                                        End Sub}
+    End Function
+
     ''' <summary>Closes the newest window, whatever it is.</summary>
     Public Shared Function Schliesse(Of T As Form)() As Schritt
         Return Bei(Of T)(Sub(f) f.Close())
