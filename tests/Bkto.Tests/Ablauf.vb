@@ -95,12 +95,18 @@ Public Class Ablauf
         Return Bei(Of T)(Sub(f) f.Close())
     End Function
 
+    ''' <summary>Raises the control's protected On... method as the user's input does.</summary>
+    Public Shared Sub Ereignis(c As Control, name As String, e As EventArgs)
+        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
     ''' <summary>A mouse click on the control as the user makes it (a check box changes its state first).</summary>
-    Public Shared Sub Klicke(c As Control)
-        For Each name In {"OnClick", "OnMouseClick"}
-            Dim m = GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance)
-            m.Invoke(c, {If(name = "OnClick", EventArgs.Empty, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))})
-        Next
+    Public Shared Sub Klicke(c As Control, Optional x As Integer = 1, Optional y As Integer = 1)
+        Dim m As New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)
+        Ereignis(c, "OnMouseDown", m)
+        Ereignis(c, "OnClick", EventArgs.Empty)
+        Ereignis(c, "OnMouseClick", m)
+        Ereignis(c, "OnMouseUp", m)
     End Sub
 
     Public Shared Function Finde(Of T As Control)(wurzel As Control, passt As Func(Of T, Boolean)) As T
