@@ -412,10 +412,10 @@ Public Class frmSummen
 
                 'Größten Ausgaben- oder Seiten- Wert ermitteln
                 nMax = .Aggregate(C1.Win.C1FlexGrid.AggregateEnum.Max, 1, 3, 12, 3)
-                ' Expenses are negative amounts, so the maximum can be below zero; then the
-                ' minimum has the largest magnitude. Example: -300 and -800 give Max -300, then
+                ' Expenses are negative amounts, so the maximum is zero (a month without
+                ' expenses) or below; then the minimum has the largest magnitude. Example: -300 and -800 give Max -300, then
                 ' Min -800, so nMax is 800.
-                If nMax < 0 Then
+                If nMax <= 0 Then
                     nMax = .Aggregate(C1.Win.C1FlexGrid.AggregateEnum.Min, 1, 3, 12, 3)
                 End If
                 nMax = Math.Abs(nMax)

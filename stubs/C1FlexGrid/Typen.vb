@@ -291,8 +291,25 @@ Public Class GridPrintParameters
 
     Public ReadOnly Property PrintPreviewDialog As PrintPreviewDialog
         Get
-            If mVorschau Is Nothing Then mVorschau = New PrintPreviewDialog
+            If mVorschau Is Nothing Then
+                mVorschau = New PrintPreviewDialog
+                ' Mono's preview leaves its print button (tag 0) without action: here it prints the document.
+                For Each leiste In mVorschau.Controls.OfType(Of ToolBar)().Where(Function(t) Type.GetType("Mono.Runtime") IsNot Nothing)
+                    AddHandler leiste.ButtonClick, AddressOf VorschauDrucken
+                Next
+            End If
             Return mVorschau
         End Get
     End Property
+
+    Private Sub VorschauDrucken(sender As Object, e As ToolBarButtonClickEventArgs)
+        If Not Equals(e.Button.Tag, 0) Then Return
+        Dim doc = mVorschau.Document, bisher = doc.PrintController
+        doc.PrintController = New Printing.StandardPrintController
+        Try
+            doc.Print()
+        Finally
+            doc.PrintController = bisher
+        End Try
+    End Sub
 End Class
