@@ -17,6 +17,7 @@ Public Class Ablauf
     Private ReadOnly zeit As Stopwatch = Stopwatch.StartNew()
     Private ReadOnly meldungen As New List(Of String)
     Private fehler As String
+    Private oben As Form
 
     ''' <summary>Runs start (which shows the first window modally) with the steps; returns the message box texts.</summary>
     Public Shared Function Starte(start As Action, ParamArray schritte() As Schritt) As List(Of String)
@@ -42,7 +43,11 @@ Public Class Ablauf
 
     Private Sub Uhr_Tick(sender As Object, e As EventArgs) Handles Uhr.Tick
         Dim f = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible AndAlso x.IsHandleCreated)
-        If f Is Nothing Then Return
+        ' A window acts only after two ticks on top, so that a closed modal window has returned first.
+        If f Is Nothing OrElse f IsNot oben Then
+            oben = f
+            Return
+        End If
         If IstMeldung(f) AndAlso gesehen.Add(f) Then meldungen.Add(MeldungText(f))
         If fehler IsNot Nothing Then
             f.Close()
@@ -88,6 +93,12 @@ Public Class Ablauf
                                             Finde(Of ComboBox)(f, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = pfad
                                             Finde(Of Button)(f, Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
                                         End Sub}
+    End Function
+
+    ''' <summary>Answers the print dialog with its button knopf (OK, Cancel).</summary>
+    Public Shared Function Drucker(knopf As String) As Schritt
+        Return New Schritt With {.Passt = Function(f) f.GetType().Name = "DialogForm",
+                                 .Tue = Sub(f) Finde(Of Button)(f, Function(b) b.Text.Replace("&", "") = knopf).PerformClick()}
     End Function
 
     ''' <summary>Closes the newest window, whatever it is.</summary>
