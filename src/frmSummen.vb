@@ -413,8 +413,8 @@ Public Class frmSummen
                 'Größten Ausgaben- oder Seiten- Wert ermitteln
                 nMax = .Aggregate(C1.Win.C1FlexGrid.AggregateEnum.Max, 1, 3, 12, 3)
                 ' Expenses are negative amounts, so the maximum is zero (a month without
-                ' expenses) or below; then the minimum has the largest magnitude. Example: -300 and -800 give Max -300, then
-                ' Min -800, so nMax is 800.
+                ' expenses) or below; then the minimum has the largest magnitude. Example:
+                ' -300, -800 and 0 give Max 0, then Min -800, so nMax is 800.
                 If nMax <= 0 Then
                     nMax = .Aggregate(C1.Win.C1FlexGrid.AggregateEnum.Min, 1, 3, 12, 3)
                 End If
