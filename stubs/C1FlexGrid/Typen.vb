@@ -131,6 +131,11 @@ Public Class Row
         Me.Grid = grid
     End Sub
 
+    Friend Function Wert(col As Integer) As Object
+        If col < Daten.Count Then Return Daten(col)
+        Return Nothing
+    End Function
+
     Public ReadOnly Property Index As Integer
         Get
             Return Grid.Rows.Liste.IndexOf(Me)
