@@ -111,6 +111,12 @@ Public Class Ablauf
         GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
     End Sub
 
+    ''' <summary>A key press on the focused control c, as the message loop hands the keyboard's WM_KEYDOWN to it.</summary>
+    Public Shared Sub Taste(c As Control, taste As Keys)
+        Dim m = Message.Create(c.Handle, &H100, New IntPtr(taste), IntPtr.Zero)
+        GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {m})
+    End Sub
+
     ''' <summary>A mouse click on the control as the user makes it (a check box changes its state first).</summary>
     Public Shared Sub Klicke(c As Control, Optional x As Integer = 1, Optional y As Integer = 1)
         Dim m As New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)

@@ -83,7 +83,8 @@ Public Class SummenTests
                Ablauf.Bei(Of frmSummen)(Sub(f) werte.Add(CStr(f.TabGiro.Rows.Count))))
         Summen(tabelle, Ablauf.Antwort(hinweis, "OK"),
             Ablauf.Bei(Of frmSummen)(Sub(f)
-                                         Ablauf.Ereignis(f, "OnKeyDown", New KeyEventArgs(Keys.F12))
+                                         f.TabGiro.Focus()
+                                         Ablauf.Taste(f.TabGiro, Keys.F12)
                                          werte.Add(CStr(f.btnAnpassen.Visible))
                                          f.btnAnpassen.PerformClick()
                                      End Sub))
