@@ -1,11 +1,11 @@
 Public Class CsvTests
     Private Const Kopf = "Buchungstag;Valuta;Empfänger;Verwendungszweck;Betrag"
-    Private Const Daten1 = "01.01.2025;01.01.2025;Firma;Lohn;2500,00"
+    Private Const Daten1 = "01.01.2025;01.01.2025;Firma Müller;Lohn;2500,00"
     Private Const Daten2 = "02.01.2025;02.01.2025;Vermieter;""Miete"";-800,00"
 
     Private Shared Function Csv(ordner As String, ParamArray zeilen() As String) As String
         PfadCsvFile = Path.Combine(ordner, "Umsatz.csv")
-        File.WriteAllText(PfadCsvFile, String.Join(vbCrLf, zeilen) & vbCrLf, Text.Encoding.Default)
+        File.WriteAllText(PfadCsvFile, String.Join(vbCrLf, zeilen) & vbCrLf)
         Return PfadCsvFile
     End Function
 
@@ -39,8 +39,7 @@ Public Class CsvTests
         Assert.Equal("7x6 Miete", zellen)
         Assert.Equal({1, 5, 6}, marken)
         Assert.Equal({&HFF, &HFE}, File.ReadAllBytes(datei).Take(2).Select(Function(b) CInt(b)))
-        Dim erwartet = Text.Encoding.Default.GetString(Text.Encoding.Default.GetBytes(String.Join(vbCrLf, Kopf, Daten1, Daten2.Replace("""", ""))))
-        Assert.Equal(erwartet & vbCrLf, File.ReadAllText(datei))
+        Assert.Equal(String.Join(vbCrLf, Kopf, Daten1, Daten2.Replace("""", "")) & vbCrLf, File.ReadAllText(datei))
     End Sub
 
     <Fact>
