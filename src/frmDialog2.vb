@@ -25,13 +25,13 @@ Public Class frmDialog2
 
         ' AuswMo2 = 0 tells the list that no end month is set, so a single month is used.
         If CheckBox1.Checked Then
-            If Bkto.GlobalModGiro.AuswMo2 <= GlobalModGiro.FiMo Then
+            If Bkto.GlobalModGiro.AuswMo2 <= GlobalModGiro.FiMo + 1 Then
                 MessageBox.Show("Filter Auswahl Monat  [bis:] " & vbCrLf & _
                                 "muß größer als Filter Monat Auswahl  [von:]  sein!", _
                                 "Filter Monat [bis:]", MessageBoxButtons.OK)
                 ' Setting the index raises cboBis_SelectedIndexChanged, which sets AuswMo2 again
                 ' if the index changes.
-                Bkto.GlobalModGiro.AuswMo2 = 0 : cboBis.SelectedIndex = 0 : cboBis.Focus()
+                Bkto.GlobalModGiro.AuswMo2 = 0 : cboBis.SelectedIndex = -1 : cboBis.Focus()
                 Exit Sub
             End If
         Else
@@ -60,17 +60,18 @@ Public Class frmDialog2
     End Sub
 
     Private Sub cboBis_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboBis.SelectedIndexChanged
-        ' The +1 gives month numbers 1 to 12 (Januar = 1), which keeps 0 free for "no end month".
+        ' The +1 gives month numbers 1 to 12 (Januar = 1), which keeps 0 free for "no end month";
+        ' FiMo counts from Januar = 0, hence FiMo + 1 below. Index -1 (the reset) is not checked.
         Bkto.GlobalModGiro.AuswMo2 = cboBis.SelectedIndex + 1
-        If Bkto.GlobalModGiro.AuswMo2 <= GlobalModGiro.FiMo Then
+        If cboBis.SelectedIndex >= 0 And Bkto.GlobalModGiro.AuswMo2 <= GlobalModGiro.FiMo + 1 Then
             MessageBox.Show("Filter Auswahl Monat  [bis:] " & vbCrLf & _
                             "muß größer als Filter Monat Auswahl  [von:]  sein!", _
                             "Filter Monat [bis:]", MessageBoxButtons.OK)
-            cboBis.SelectedIndex = 0 : cboBis.Focus()
+            cboBis.SelectedIndex = -1 : cboBis.Focus()
         End If
     End Sub
 
-    Private Sub CheckBox1_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CheckBox1.MouseClick
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
         lblVon.Visible = CheckBox1.Checked
         lblBis.Visible = CheckBox1.Checked
         cboBis.Visible = CheckBox1.Checked

@@ -72,6 +72,7 @@ Public Class frmDrucktext
             FileClose(intFile)
         Catch ex As Exception
             MessageBox.Show("Fehler beim Schreiben der Datei KopfZeile.dat   " & ex.Message, "Fehler", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            FileClose(intFile)
         End Try
     End Sub
 

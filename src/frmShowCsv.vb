@@ -110,7 +110,7 @@ Public Class frmShowCsv
       End Try
    End Sub
 
-   Private Sub CSV_FileSave()
+   Private Function CSV_FileSave() As Boolean
       Dim PfadCsvFile As String = GlobalModGiro.PfadCsvFile
 
       '----------------------------
@@ -120,15 +120,16 @@ Public Class frmShowCsv
          strClipSeparators = TabImport.ClipSeparators
          TabImport.ClipSeparators = ";" + vbCr     ' Steuerzeichen ersetzen
          TabImport.SaveGrid(PfadCsvFile, C1.Win.C1FlexGrid.FileFormatEnum.TextCustom, C1.Win.C1FlexGrid.FileFlags.None, System.Text.Encoding.Unicode) ' Unicode UTF-16
+         Return True
       Catch ex As Exception
          MessageBox.Show("Fehler bei speichern der Tabelle" & Err.Description)
+         Return False
       End Try
-   End Sub
+   End Function
 
    Private Sub cmdUebernehmen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUebernehmen.Click
       ' The file is saved before closing so that the import goes on with the cleaned rows.
-      CSV_FileSave()
-      Close()
+      If CSV_FileSave() Then Close()
    End Sub
 
    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

@@ -257,7 +257,7 @@ Public Class frmSummen
                 saldoM = 0
                 For i = 1 To .Rows.Count - 1
                     If i >= .Rows.Count Then Exit For
-                    If .GetData(i, 8).ToString.ToUpper = "EINNAHMEN" Then
+                    If Convert.ToString(.GetData(i, 8)).ToUpper = "EINNAHMEN" Then
                         ' Matching rows must hold a date in column 2 and a number in column 4,
                         ' otherwise the implicit conversion throws.
                         zDat = .GetData(i, 2)
@@ -294,7 +294,7 @@ Public Class frmSummen
             For j = 1 To 12
                 saldoM = 0
                 For i = 1 To .Rows.Count - 1
-                    If .GetData(i, 8).ToString.ToUpper = "AUSGABEN" Then
+                    If Convert.ToString(.GetData(i, 8)).ToUpper = "AUSGABEN" Then
                         If i >= .Rows.Count Then Exit For
                         zDat = .GetData(i, 2)
                         cmonth = zDat.Month
@@ -484,20 +484,21 @@ Public Class frmSummen
             .PrintParameters.PrintPreviewDialog.Width = 800
             .PrintParameters.PrintPreviewDialog.Height = 800
             .PrintParameters.PrintPreviewDialog.PrintPreviewControl.AutoZoom = True
-            If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
-            'Druckeinrichtung
-            'Drucker auswählen falls nicht voreingestelltem
-            doc.PrinterSettings = PrintDialog1.PrinterSettings
-            With doc.DefaultPageSettings
-                ' Landscape (wie vorgehen):
-                .Landscape = True
-                .Margins.Left = 180
-                .Margins.Top = 180
-                .Margins.Bottom = 180
-            End With
-            .PrintGrid("Jahr", C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog _
-              Or C1.Win.C1FlexGrid.PrintGridFlags.ShowPrintDialog, "Einnahmen, Ausgaben und Saldo Konto:  " & GlobalModGiro.aktKonto, _
-               vbTab)
+            If PrintDialog1.ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
+                'Druckeinrichtung
+                'Drucker auswählen falls nicht voreingestelltem
+                doc.PrinterSettings = PrintDialog1.PrinterSettings
+                With doc.DefaultPageSettings
+                    ' Landscape (wie vorgehen):
+                    .Landscape = True
+                    .Margins.Left = 180
+                    .Margins.Top = 180
+                    .Margins.Bottom = 180
+                End With
+                .PrintGrid("Jahr", C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog _
+                  Or C1.Win.C1FlexGrid.PrintGridFlags.ShowPrintDialog, "Einnahmen, Ausgaben und Saldo Konto:  " & GlobalModGiro.aktKonto, _
+                   vbTab)
+            End If
 
             .Cols(0).Visible = True
             .Cols(2).Width = sp2Breit
@@ -534,20 +535,21 @@ Public Class frmSummen
             .PrintParameters.PrintPreviewDialog.Width = 800
             .PrintParameters.PrintPreviewDialog.Height = 800
             .PrintParameters.PrintPreviewDialog.PrintPreviewControl.AutoZoom = True
-            If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
-            'Druckeinrichtung
-            'Drucker auswählen falls nicht voreingestelltem
-            doc.PrinterSettings = PrintDialog1.PrinterSettings
-            With doc.DefaultPageSettings
-                ' Landscape (wie vorgehen):
-                .Landscape = True
-                .Margins.Left = 180
-                .Margins.Top = 180
-                .Margins.Bottom = 180
-            End With
+            If PrintDialog1.ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
+                'Druckeinrichtung
+                'Drucker auswählen falls nicht voreingestelltem
+                doc.PrinterSettings = PrintDialog1.PrinterSettings
+                With doc.DefaultPageSettings
+                    ' Landscape (wie vorgehen):
+                    .Landscape = True
+                    .Margins.Left = 180
+                    .Margins.Top = 180
+                    .Margins.Bottom = 180
+                End With
 
-            .PrintGrid("Jahr", C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog _
-              Or C1.Win.C1FlexGrid.PrintGridFlags.ShowPrintDialog, "Einnahmen, Ausgaben und Saldo  Konto:  " & GlobalModGiro.aktKonto, vbTab)
+                .PrintGrid("Jahr", C1.Win.C1FlexGrid.PrintGridFlags.ShowPreviewDialog _
+                  Or C1.Win.C1FlexGrid.PrintGridFlags.ShowPrintDialog, "Einnahmen, Ausgaben und Saldo  Konto:  " & GlobalModGiro.aktKonto, vbTab)
+            End If
 
             .Styles.Alternate.BackColor = Color.LightYellow
             .BorderStyle = GlobalModGiro.Border
@@ -674,7 +676,7 @@ Public Class frmSummen
                 saldoM = 0
                 For i = 1 To .Rows.Count - 1
                     If i >= .Rows.Count Then Exit For
-                    If .GetData(i, 7).ToString.ToUpper = admComment Then
+                    If Convert.ToString(.GetData(i, 7)).ToUpper = admComment Then
                         zDat = .GetData(i, 2)
                         cmonth = zDat.Month
                         cYear = zDat.Year
@@ -701,6 +703,7 @@ Public Class frmSummen
             GlobalModGiro.xSave = True
         Catch ex As Exception
             MessageBox.Show("Fehler bei speichern der Tabelle" & Err.Description)
+            Exit Sub
         End Try
 
         GlobalModGiro.xSave = True
@@ -713,10 +716,10 @@ Public Class frmSummen
         With TabGiro
             .Redraw = False
             For IC1 = 1 To .Rows.Count - 1
-                If .GetData(IC1, 8).ToString.ToUpper = "EINNAHMEN" Then
+                If Convert.ToString(.GetData(IC1, 8)).ToUpper = "EINNAHMEN" Then
                     blnEinn = True
                 End If
-                If .GetData(IC1, 8).ToString.ToUpper = "AUSGABEN" Then
+                If Convert.ToString(.GetData(IC1, 8)).ToUpper = "AUSGABEN" Then
                     blnAus = True
                 End If
             Next

@@ -110,12 +110,11 @@ Public Class DialogTests
                                           d.cboBis.SelectedIndex = 2
                                       End Sub),
             Ablauf.Antwort("muß größer", "OK"),
-            Ablauf.Antwort("muß größer", "OK"),
             Ablauf.Bei(Of frmDialog2)(Sub(d)
                                           Ablauf.Klicke(d.CheckBox1)
                                           d.OK_Button.PerformClick()
                                       End Sub))
-        Assert.Equal(2, meldungen.Count)
+        Assert.Equal(1, meldungen.Count)
         Assert.Equal(DialogResult.OK, ergebnis)
         Assert.Equal(0, AuswMo2)
     End Sub
