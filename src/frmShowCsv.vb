@@ -93,14 +93,12 @@ Public Class frmShowCsv
       End If
    End Sub
 
-   Private Sub cmdBuchen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
+   Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
       Dim PfadCsvFile As String = GlobalModGiro.PfadCsvFile
 
       '----------------------------
       'csv-Datei von Tabelle speichern
       Try ' mit ausgewählter Codepage eine Datei sichern 
-         Dim strClipSeparators As String = ""
-         strClipSeparators = TabImport.ClipSeparators
          TabImport.ClipSeparators = ";" + vbCr    ' Steuerzeichen ersetzen
 
          TabImport.SaveGrid(PfadCsvFile, C1.Win.C1FlexGrid.FileFormatEnum.TextCustom, C1.Win.C1FlexGrid.FileFlags.None, System.Text.Encoding.Unicode) ' Unicode UTF-16
@@ -116,8 +114,6 @@ Public Class frmShowCsv
       '----------------------------
       'csv-Datei von Tabelle speichern
       Try ' mit ausgewählter Codepage eine Datei sichern 
-         Dim strClipSeparators As String = ""
-         strClipSeparators = TabImport.ClipSeparators
          TabImport.ClipSeparators = ";" + vbCr     ' Steuerzeichen ersetzen
          TabImport.SaveGrid(PfadCsvFile, C1.Win.C1FlexGrid.FileFormatEnum.TextCustom, C1.Win.C1FlexGrid.FileFlags.None, System.Text.Encoding.Unicode) ' Unicode UTF-16
          Return True
