@@ -83,7 +83,7 @@ Public Class frmSummen
         With cboJahr
             Dim zDat As Date = Nothing
             Dim aJahr As String = ""
-            Dim impZdat As String = ""
+            Dim letztesJahr As String = ""
             Dim xjahr As Integer = 0
             Try
                 .Items.Clear()
@@ -93,8 +93,8 @@ Public Class frmSummen
                     If IsDate(TabGiro.GetData(xjahr, 2)) Then
                         zDat = TabGiro.GetData(xjahr, 2)
                         aJahr = zDat.Year
-                        If impZdat <> aJahr Then .Items.Add(aJahr)
-                        impZdat = zDat.Year
+                        If letztesJahr <> aJahr Then .Items.Add(aJahr)
+                        letztesJahr = zDat.Year
                     End If
                 Next
             Catch ex As Exception
@@ -204,7 +204,7 @@ Public Class frmSummen
         With tabSummen
             .Rows.Count = 15
             .Cols.Count = 6
-            .Cols(5).Visible = False 'Spalte OsDrawCell ausblenden
+            .Cols(5).Visible = False 'Spalte Summe Anmerkung ausblenden
             .SelectionMode = C1.Win.C1FlexGrid.SelectionModeEnum.ListBox
             .HighLight = C1.Win.C1FlexGrid.HighLightEnum.Always
             .KeyActionTab = C1.Win.C1FlexGrid.KeyActionEnum.MoveAcross
@@ -336,22 +336,22 @@ Public Class frmSummen
         Dim nMax As Integer = 0
         With tabSummen
             Dim nEin As Decimal = .GetData(e.Row, 2)
-            Dim nWert1 As Decimal = .GetData(e.Row, 3)
-            nWert1 = Math.Abs(nWert1)
+            Dim nAus As Decimal = .GetData(e.Row, 3)
+            nAus = Math.Abs(nAus)
             Dim nSaldo As Decimal = .GetData(e.Row, 4)
 
             If chkProzAusSald.Checked Then
                 'Als Maximum Soll oder Haben nehmen
                 nMax = Int(nEin)
-                If nWert1 > nEin Then nMax = Int(nWert1)
+                If nAus > nEin Then nMax = Int(nAus)
                 If e.Col = 3 Then
-                    If nWert1 <> 0 And nMax <> 0 Then
+                    If nAus <> 0 And nMax <> 0 Then
                         ' Zellenrechteck holen
                         Dim r As Rectangle = e.Bounds
                         ' Bar length in pixels is value * w / nMax, so the reference value fills
                         ' exactly w. Example: w 160, income 2000 and expenses 1500 give nMax 2000
                         ' and an expense bar of 1500 / (2000 / 160) = 120.
-                        Dim k As Integer = CInt((nWert1 / (nMax / w)))
+                        Dim k As Integer = CInt((nAus / (nMax / w)))
                         r.Width = k
                         ' zellen hintergrund zeichnen:
                         e.DrawCell(C1.Win.C1FlexGrid.DrawCellFlags.Background Or C1.Win.C1FlexGrid.DrawCellFlags.Border)
@@ -420,11 +420,11 @@ Public Class frmSummen
                 End If
                 nMax = Math.Abs(nMax)
                 If e.Col = 3 Then
-                    If nWert1 <> 0 And nMax <> 0 Then
+                    If nAus <> 0 And nMax <> 0 Then
                         ' Zellenrechteck holen
                         Dim r As Rectangle = e.Bounds
-                        nWert1 = Math.Abs(nWert1)
-                        Dim k As Integer = CInt((nWert1 / (nMax / w)))
+                        nAus = Math.Abs(nAus)
+                        Dim k As Integer = CInt((nAus / (nMax / w)))
                         r.Width = k
                         ' zellen hintergrund zeichnen:
                         e.DrawCell(C1.Win.C1FlexGrid.DrawCellFlags.Background Or C1.Win.C1FlexGrid.DrawCellFlags.Border)
@@ -645,17 +645,17 @@ Public Class frmSummen
         saldoM = 0 : saldoJ = 0
         Dim zDat As Date = Nothing
         Dim cmonth As String = ""
-        Dim admComment As String = ""
+        Dim auswAnm As String = ""
         ' Without a selection nothing changes.
         If lstSumAnm.SelectedItem Is Nothing Then Exit Sub
-        admComment = lstSumAnm.SelectedItem.ToString.ToUpper
+        auswAnm = lstSumAnm.SelectedItem.ToString.ToUpper
 
         ' Stays disabled until the next click in lstSumAnm.
         btnAnm.Enabled = False
         btnAnm.BackColor = Color.WhiteSmoke
         With tabSummen
             .Cols(5).Visible = True 'Sp 5 für Auswahl Anmerkung
-            .Cols(5).Caption = admComment
+            .Cols(5).Caption = auswAnm
             ' With the remark column shown, w is shared by four columns: (878 - 98) / 4 = 195,
             ' minus 10 = 185.
             w = (.Width - (.Cols(1).WidthDisplay + .Cols(0).WidthDisplay))
@@ -676,7 +676,7 @@ Public Class frmSummen
                 saldoM = 0
                 For i = 1 To .Rows.Count - 1
                     If i >= .Rows.Count Then Exit For
-                    If Convert.ToString(.GetData(i, 7)).ToUpper = admComment Then
+                    If Convert.ToString(.GetData(i, 7)).ToUpper = auswAnm Then
                         zDat = .GetData(i, 2)
                         cmonth = zDat.Month
                         cYear = zDat.Year
@@ -711,15 +711,15 @@ Public Class frmSummen
 
     Private Sub PruefeSumEinAus()
         Dim blnEinn, blnAus As Boolean
-        Dim IC1 As Integer
+        Dim i As Integer
 
         With TabGiro
             .Redraw = False
-            For IC1 = 1 To .Rows.Count - 1
-                If Convert.ToString(.GetData(IC1, 8)).ToUpper = "EINNAHMEN" Then
+            For i = 1 To .Rows.Count - 1
+                If Convert.ToString(.GetData(i, 8)).ToUpper = "EINNAHMEN" Then
                     blnEinn = True
                 End If
-                If Convert.ToString(.GetData(IC1, 8)).ToUpper = "AUSGABEN" Then
+                If Convert.ToString(.GetData(i, 8)).ToUpper = "AUSGABEN" Then
                     blnAus = True
                 End If
             Next
