@@ -35,7 +35,6 @@ Public Class frmSummen
 
         lstSumAnm.Items.Clear()
         Try
-            i = 0
             ' Remark entries come from the combo on frmBankkonten, so that form must already be
             ' loaded.
             For i = 0 To frmBankkonten.cboEditAnm.Items.Count - 1
@@ -145,8 +144,6 @@ Public Class frmSummen
             .Rows.Count = 1
             'Prüfen ob Datei existiert
             If GlobalModGiro.PfadTabelle = "" Then
-                Exit Sub
-            ElseIf String.IsNullOrEmpty(GlobalModGiro.PfadTabelle) Then
                 Exit Sub
             ElseIf My.Computer.FileSystem.FileExists(GlobalModGiro.PfadTabelle) Then
                 ' Tab-separated Unicode text, the same format btnAnpassen and cmdBuchen write
