@@ -62,14 +62,17 @@ Public Class SummenTests
                                          Ablauf.Klicke(g, x, y)
                                          Ablauf.Klicke(g, x, y)
                                          Ablauf.Finde(Of ComboBox)(g, Function(c) True).SelectedItem = "PRIVAT"
+                                         ' The grid holds the focus again after the edit, so F12 reaches the form.
+                                         Ablauf.Taste(Ablauf.Finde(Of Control)(f, Function(c) c.Focused), Keys.F12)
+                                         werte.Add(CStr(f.btnAnpassen.Visible))
                                          speichern = f.cmdBuchen.Visible
                                          f.cmdBuchen.PerformClick()
                                      End Sub))
-        Assert.Equal({"März 1000 -300 700 / Jahr 1000 -300 700 / False", "True MIETE Januar 2500 -800 1700 -800 / März 0 0 0"}, werte)
+        Assert.Equal({"März 1000 -300 700 / Jahr 1000 -300 700 / False", "True MIETE Januar 2500 -800 1700 -800 / März 0 0 0", "True"}, werte)
         Assert.True(speichern)
         Jahr = Jahr1
         Summen(tabelle, Ablauf.Bei(Of frmSummen)(Sub(f) werte.Add(Zeile(f, 1) & " " & CStr(f.TabGiro.GetData(3, 8)))))
-        Assert.Equal("Januar 0 -800 -800 PRIVAT", werte(2))
+        Assert.Equal("Januar 0 -800 -800 PRIVAT", werte(3))
     End Sub
 
     <Fact>
